@@ -19,16 +19,17 @@ Module Module1
         Optional ByRef sMsgErr As String = "" _
     ) As Boolean
         Try
+            sMsgErr = ""
             ' Mode d'ouverture : écrase le contenu s'il existe déja
             ' Ferme le fichier, même en cas d'erreur
             Using objStreamWriter As New StreamWriter(sCheminFichier, False, System.Text.Encoding.GetEncoding(iCodePageWindowsLatin1252))
                 objStreamWriter.Write(sContenu)
             End Using
-            ' On failure the result stays False, the Boolean default. sMsgErr is set only then and
-            ' is left as passed on success.
+            ' En cas d'erreur, le résultat reste Faux et sMsgErr en dit la cause
             bEcrireFichier = True
         Catch Ex As Exception
             sMsgErr = "Impossible d'écrire les données dans le fichier :" & vbCrLf & sCheminFichier & vbCrLf & sCauseErrPoss & vbCrLf & Ex.Message
+            If bPrompt Then MsgBox(sMsgErr, MsgBoxStyle.Exclamation)
         End Try
     End Function ' bEcrireFichier >>
 

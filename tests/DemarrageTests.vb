@@ -37,4 +37,20 @@ Public Class DemarrageTests
         Assert.Equal("liste précédente", File.ReadAllText(sIps))
     End Sub
 
+    <Fact>
+    Public Sub Demarrage_IpsTxtVerrouille_PrevientLUtilisateur()
+        ' Un dossier du même nom empêche d'écrire le fichier, même en root
+        File.Delete(sIps)
+        Directory.CreateDirectory(sIps)
+        Try
+            Using oProcessus As Process = oLancer(Path.GetTempFileName())
+                ' Le message d'erreur attend qu'on le ferme
+                Assert.False(oProcessus.WaitForExit(5000))
+                oProcessus.Kill()
+            End Using
+        Finally
+            Directory.Delete(sIps)
+        End Try
+    End Sub
+
 End Class

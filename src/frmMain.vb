@@ -39,7 +39,6 @@ Public Class frmMain
 
             For Each oitem In DirEntry.Children       ' une instruction de boucle pour parcourir les domaines
 
-                Dim TreeNode1 As New TreeNode(oitem.Name)
                 Select Case oitem.SchemaClassName
                     Case "Domain" ' si on a trouvé un domaine
                         Dim nodeFils As New TreeNode(oitem.Name)

@@ -24,7 +24,7 @@ Public Class frmMain
     ''' Runs the whole job at load: fills the tree, writes Ips.txt next to the executable, then End
     ''' stops the process whether or not the listing succeeded.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim DirEntry As New DirectoryEntry() ' déclaration d'un objet DirectoryEntry
         Const  sNOM_FIC_IPS As String = "Ips.txt"
 
@@ -76,7 +76,7 @@ Public Class frmMain
         End
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSend.Click
+    Private Sub CmdSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSend.Click
         If Not txtcomputer.Text = "" And Not txtmessage.Text = "" Then
             ' Quotes are stripped so the name stays one quoted argument. Style 2 runs the command
             ' minimized with focus.

@@ -78,9 +78,8 @@ Public Class frmMain
 
     Private Sub CmdSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSend.Click
         If Not txtcomputer.Text = "" And Not txtmessage.Text = "" Then
-            ' Quotes are stripped so the name stays one quoted argument. Style 2 runs the command
-            ' minimized with focus.
-            Shell("net send """ & Replace(txtcomputer.Text, """", "") & """ " & txtmessage.Text, 2)
+            ' Quotes are stripped so the name stays one quoted argument.
+            Shell("net send """ & Replace(txtcomputer.Text, """", "") & """ " & txtmessage.Text, AppWinStyle.MinimizedFocus)
         txtmessage.Text = ""
         txtmessage.Focus()
         End If
@@ -110,10 +109,10 @@ End Function
 
     Private Sub CmdPing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdPing.Click
         ' Pings the resolved address, not the name. It is empty when the last lookup failed.
-        Shell("PING """ & Replace(TextBox1.Text, """", "") & """", 2)
+        Shell("PING """ & Replace(TextBox1.Text, """", "") & """", AppWinStyle.MinimizedFocus)
     End Sub
 
     Private Sub CmdSendAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSendAll.Click
-        Shell("net send ALL " & txtmessage.Text, 2)
+        Shell("net send ALL " & txtmessage.Text, AppWinStyle.MinimizedFocus)
     End Sub
 End Class

@@ -42,7 +42,7 @@ Public Class frmMain
                 Select Case oitem.SchemaClassName
                     Case "Domain" ' si on a trouvé un domaine
                         Dim nodeFils As New TreeNode(oitem.Name)
-                        TreeView1.Nodes.AddRange(New TreeNode() {nodeFils})
+                        TreeView1.Nodes.Add(nodeFils)
                         Dim oDom As New DirectoryEntry
 
                         ' Tous les ordinateurs
